@@ -38,8 +38,6 @@ Module INI_write
 
     Public Const CSIDL_TEMPLATES As Short = 21
     Private Const MAX_PATH As Integer = 260
-    Public Declare Function GetPrivateProfileString Lib "kernel32"  Alias "GetPrivateProfileStringA"(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    Public Declare Function WritePrivateProfileString Lib "kernel32"  Alias "WritePrivateProfileStringA"(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 
 	Public Function ReadINI(ByRef section As String, ByRef Key As String, ByRef FileName As String) As String
 		Dim L As Integer
@@ -456,8 +454,6 @@ L0:
 
 
     Public Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As Int32) As Int32
-    Public Declare Function SHGetPathFromIDList Lib "shell32" Alias "SHGetPathFromIDListA" (ByVal pidl As Int32, ByVal pszPath As String) As Int32
-    Public Declare Function SHGetSpecialFolderLocation Lib "shell32" (ByVal hWndOwner As Int32, ByVal nFolder As Int32, ByRef ppidl As Int32) As Int32
 
     Public Declare Function SHGetFileInfo Lib "shell32.dll" Alias "SHGetFileInfoA" (ByVal pszPath As String, _
                ByVal dwFileAttributes As Integer, _
@@ -466,8 +462,5 @@ L0:
                ByVal uFlags As Integer) As Integer
 
 
-    Declare Function SendMessage Lib "user32" Alias "SendMessageA" _
-        (ByVal hwnd As IntPtr, ByVal wMsg As Int32, _
-         ByVal wParam As Int32, ByVal lParam As Int32) As Int32
 
 End Module

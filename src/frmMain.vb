@@ -18,9 +18,6 @@ Public Class frmMain
     Dim colbs As Color = SystemColors.ControlDarkDark
     Dim colbl As Color = SystemColors.ControlLightLight
 
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Private Declare Function ReleaseCapture Lib "user32" () As Integer
-
     ''' <summary>
     ''' When the form is built through DefInstance, the flag makes it the default instance.
     ''' Otherwise only the first instance of the startup form type becomes the default, and any
@@ -189,17 +186,18 @@ Public Class frmMain
             .UseNewUI = False
             .EditBox = False
 
-            UseDir = .BrowseForFolder(Me.Handle.ToInt32, m_sMessage, lBrowsetype, lDefaultFolder)
-            If Len(UseDir) = 0 Then
+            Dim Chosen As String = .BrowseForFolder(Me.Handle.ToInt32, m_sMessage, lBrowsetype, lDefaultFolder)
+            If Len(Chosen) = 0 Then
             Else
-                ' The returned path loses its last character before use. An empty result leaves
-                ' UseDir empty.
-                UseDir = Mid(UseDir, 1, Len(UseDir) - 1)
+                ' The returned path loses its last character before use. Only a folder that is
+                ' taken becomes UseDir; cancel and the refused Temp folder leave it as it was.
+                Chosen = Mid(Chosen, 1, Len(Chosen) - 1)
 
                 '保存フォルダー指定
-                If UseDir = ApriPath + "\Temp" Then
+                If Chosen = ApriPath + "\Temp" Then
                     MessageBox.Show("このフォルダーは使用出来ません。")
                 Else
+                    UseDir = Chosen
                     MsgBox("指定フォルダ：" & UseDir)
                     DefInstance.StatusBar.Panels(0).Text = "　VB作成フォルダ　：　" & UseDir
                     InitVBS_cmd_MouseLeave(InitVBS_cmd, Nothing)
@@ -426,7 +424,7 @@ err_:
         Drives = System.IO.Directory.GetLogicalDrives
 
         For Rk = 0 To UBound(Drives)
-            Add_Drive(Mid(Drives(Rk), 1, 2))
+            Add_Drive(Split(Replace(Drives(Rk), "/", "\"), "\")(0))
         Next
 
         '最初のディレクトリ
@@ -577,8 +575,6 @@ doneGettingFiles:
             L2.Items(i).Selected = Not wasSelected
             L2.Items(i).Selected = wasSelected
 
-            B.Dispose()
-
         End If
 
     End Sub
@@ -612,7 +608,7 @@ doneGettingFiles:
         p3 = New System.Drawing.Pen(coltl)
         p4 = New System.Drawing.Pen(colbs)
 
-        B = New Bitmap(W, H, Imaging.PixelFormat.Format64bppPArgb)
+        B = New Bitmap(W, H, Imaging.PixelFormat.Format32bppPArgb)
         GR = Graphics.FromImage(B)
 
         ' D comes from the longer side of Me.P1. The box uses AutoSize mode, so its size is the
@@ -686,8 +682,8 @@ doneGettingFiles:
     Public Sub GotoPath(ByVal path As String)
         Dim i As Integer, bits() As String
 
-        ' "C:" becomes "C:\" so the drive is still found by its first two characters. Splitting
-        ' "D:\A\Temp" gives "D:", "A" and "Temp".
+        ' "C:" becomes "C:\" so the drive, the part before the first separator, is still found.
+        ' Splitting "D:\A\Temp" gives "D:", "A" and "Temp"; "\home\Temp" gives "", "home" and "Temp".
         If Microsoft.VisualBasic.Right(path, 1) = ":" Then
             path = path & "\"
         End If
@@ -699,7 +695,7 @@ doneGettingFiles:
             ' Every matching drive node is selected in turn. When LoadList has added the drives
             ' more than once, the last match wins.
             For i = 0 To T1.GetNodeCount(False) - 1
-                If Mid(path, 1, 2).ToLower = T1.Nodes(i).Text.ToLower Then
+                If Split(Replace(path, "/", "\"), "\")(0).ToLower = T1.Nodes(i).Text.ToLower Then
                     T1.SelectedNode = T1.Nodes(i)
                 End If
             Next
@@ -872,7 +868,7 @@ doneGettingFiles:
             Me.StatusBar.Panels(1).Text = UseLastDir
 
             h = New System.IO.FileStream(L2.FocusedItem.SubItems(4).Text, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            .Picture1.Image = System.Drawing.Image.FromStream(h)
+            .Picture1.Image = New Bitmap(System.Drawing.Image.FromStream(h))
             h.Close()
 
             .ShowDialog()

@@ -4,12 +4,9 @@ Module ModApi
     ''' ANSI call writes into it.
     ''' </summary>
     Public Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
-    Public Declare Function Unzip Lib "UNZIP32" Alias "UnZip" (ByVal hwnd As Integer, ByVal szCmdLine As String, ByVal SzOutput As String, ByVal dwSize As Integer) As Integer
     Public Declare Function Zip Lib "ZIP32J" (ByVal hwnd As Integer, ByVal szCmdLine As String, ByVal SzOutput As String, ByVal dwSize As Integer) As Integer
     Public Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As Integer, ByVal x As Integer, ByVal Y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As Integer, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
     Public Declare Function PlgBlt Lib "gdi32" (ByVal hdcDest As Integer, ByRef lpPoint As POINTAPI, ByVal hdcSrc As Integer, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hbmMask As Integer, ByVal xMask As Integer, ByVal yMask As Integer) As Integer
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
-    Public Declare Function ReleaseCapture Lib "user32" () As Integer
 
     Private Const MAX_PATH As Short = 260
     Private Const BIF_BROWSEFORCOMPUTER As Short = 4096
@@ -24,7 +21,6 @@ Module ModApi
     Private Const SWP_SHOWWINDOW As Short = 64
 
     Declare Function SearchPath Lib "kernel32" Alias "SearchPathA" (ByVal lpPath As String, ByVal lpFileName As String, ByVal lpExtension As String, ByVal nBufferLength As Integer, ByVal lpBuffer As String, ByVal lpFilePart As String) As Integer
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Short, ByVal lParam As Integer) As Integer
 
     Public Const SW_SHOWNORMAL As Short = 1
     ''' <summary>
