@@ -26,11 +26,28 @@ Public Class GatedTests
                        Data.Zip(New Dictionary(Of String, Byte()) From {{"Project1.vbp", Text.Encoding.ASCII.GetBytes("Type=Exe")}, {"Form1.frm", Text.Encoding.ASCII.GetBytes("Begin")}}))
     End Sub
 
+    ''' <summary>
+    ''' Opens the main window with the three gated buttons enabled, as the key check would, with
+    ''' UseDir at a new folder and the given picture in Temp as the last one previewed; gives the
+    ''' folder.
+    ''' </summary>
+    Private Shared Function OpenBehindTheGate(ByRef main As frmMain, ByVal previewed As String) As String
+        main = UI.OpenMain()
+        main.InitVBS_cmd.Enabled = True
+        main.VBSAttach_cmd.Enabled = True
+        main.VBS_Run_cmd.Enabled = True
+        Dim output As String = Data.ScratchFolder()
+        UseDir = output.Replace("/", "\")
+        SubNO = 0
+        UseLastDir = ApriPath & "\Temp\" & previewed
+        Return output
+    End Function
+
     <Fact>
     Public Sub ChoosingAFolderMakesItUseDirWhileTheTempFolderAndCancelLeaveUseDir()
         UI.Run(Sub()
-                   Dim main As frmMain = UI.OpenMain()
-                   main.InitVBS_cmd.Enabled = True
+                   Dim main As frmMain = Nothing
+                   OpenBehindTheGate(main, "")
                    Dim chosen As String = Data.ScratchFolder()
                    Dim messages As New List(Of String)
 
@@ -60,12 +77,8 @@ Public Class GatedTests
     Public Sub ExtractUnpacksTheSampleIntoUseDirMemo3ThenIntoSub001()
         UI.Run(Sub()
                    SampleRecord()
-                   Dim main As frmMain = UI.OpenMain()
-                   main.VBSAttach_cmd.Enabled = True
-                   Dim output As String = Data.ScratchFolder()
-                   UseDir = output.Replace("/", "\")
-                   SubNO = 0
-                   UseLastDir = ApriPath & "\Temp\sample.jpg"
+                   Dim main As frmMain = Nothing
+                   Dim output As String = OpenBehindTheGate(main, "sample.jpg")
 
                    UI.Click(main.VBSAttach_cmd)
                    Assert.Equal({"Form1.frm", "Project1.vbp"}, Directory.GetFiles(Path.Combine(output, "Sample")).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
@@ -81,13 +94,8 @@ Public Class GatedTests
         UI.Run(Sub()
                    SampleRecord()
                    Dim opened As String = FakeOpener()
-                   Dim main As frmMain = UI.OpenMain()
-                   main.VBSAttach_cmd.Enabled = True
-                   main.VBS_Run_cmd.Enabled = True
-                   Dim output As String = Data.ScratchFolder()
-                   UseDir = output.Replace("/", "\")
-                   SubNO = 0
-                   UseLastDir = ApriPath & "\Temp\sample.jpg"
+                   Dim main As frmMain = Nothing
+                   Dim output As String = OpenBehindTheGate(main, "sample.jpg")
                    UI.Click(main.VBSAttach_cmd)
 
                    UI.Click(main.VBS_Run_cmd)
@@ -102,13 +110,8 @@ Public Class GatedTests
         UI.Run(Sub()
                    SampleRecord()
                    Dim opened As String = FakeOpener()
-                   Dim main As frmMain = UI.OpenMain()
-                   main.VBSAttach_cmd.Enabled = True
-                   main.VBS_Run_cmd.Enabled = True
-                   Dim output As String = Data.ScratchFolder()
-                   UseDir = output.Replace("/", "\")
-                   SubNO = 0
-                   UseLastDir = ApriPath & "\Temp\unknown.jpg"
+                   Dim main As frmMain = Nothing
+                   Dim output As String = OpenBehindTheGate(main, "unknown.jpg")
                    Dim title As String = Nothing
                    UI.Answer(Of frmMensaje)(Sub(box)
                                                 title = box.lblTitle.Text
