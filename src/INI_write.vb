@@ -462,5 +462,4 @@ L0:
                ByVal uFlags As Integer) As Integer
 
 
-
 End Module
