@@ -134,6 +134,7 @@ Public Class GradiantButton
         ' With a 76x36 button and 30x13.6 text, x = 38 - 15 = 23 and y = 18 - 7 = 11;
         ' Convert.ToInt32 rounds halves to even.
         e.Graphics.DrawString(_Text, textFont, myTextBrush, Convert.ToInt32(Me.Width / 2) - Convert.ToInt32(textSize.Width / 2), Convert.ToInt32(Me.Height / 2) - Convert.ToInt32(textSize.Height / 2))
+        myBrushGradient.Dispose() : myBrushNormal.Dispose() : myTextBrush.Dispose()
     End Sub
     Protected Overrides Sub OnMouseLeave(ByVal e As System.EventArgs)
         SwapMouse = False

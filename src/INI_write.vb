@@ -91,8 +91,8 @@ L0:
 			End If
 
 
-			' The recursive call omits R, so submenus are always toggled even when R is False.
-			If M.MenuItems.Count > 0 Then AddMenuH(M.MenuItems)
+			' Submenus get the same R, so they are set or toggled as their parent is.
+			If M.MenuItems.Count > 0 Then AddMenuH(M.MenuItems, R)
 
 		Next
 	End Sub
@@ -100,22 +100,22 @@ L0:
 
         If frm Is Nothing Then Exit Sub
 
-        Dim S As Integer
-        Dim B As Integer
+        Dim S As Double
+        Dim B As Double
 
 
-        Dim O As Integer
-        Dim G As Integer
+        Dim O As Double
+        Dim G As Double
 
         If Show Then
-            S = 1
-            ' The typed text is converted to a number. Text that is not numeric raises an error.
-            B = InputBox("Enter value")
-            O = 1
-        Else
-            S = InputBox("Enter value")
+            ' Opacity runs from 0 to 1 in tenths when showing, and back from 1 to 0 when hiding.
+            S = 0
             B = 1
-            O = -1
+            O = 0.1
+        Else
+            S = 1
+            B = 0
+            O = -0.1
         End If
         ' The form is disabled while fading so clicks are ignored. DoEvents keeps it repainting.
         frm.Enabled = False
@@ -311,9 +311,9 @@ L0:
 
 	Private Sub Mdown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
-		' Zoom mode starts when the picture fits the panel, or on the GetKeyState test. Dragging
-		' needs the left button and an oversized picture.
-		If isBigger(sender, ownerPnl, False) = False Or GetKeyState(Keys.ShiftKey) > 50 Then
+		' Zoom mode starts when the picture fits the panel, or while Shift is held (the high bit of
+		' GetKeyState). Dragging needs the left button and an oversized picture.
+		If isBigger(sender, ownerPnl, False) = False Or (GetKeyState(Keys.ShiftKey) And &H8000) <> 0 Then
 			Zooming = True
 			Set_Cur(sender, "Zoom.cur")
 			Zlx = e.X
@@ -334,6 +334,7 @@ L0:
 		If Zooming Then
 			Dim R As New Rectangle()
 			R = GetR(e)
+			Zooming = False
 
 		Else
             If isBigger(sender, ownerPnl, False) Then
@@ -392,6 +393,7 @@ L0:
 
 			G.DrawRectangle(P, R)
 			G.Dispose()
+			P.Dispose()
 		Else
 			If Down Then
 				' This keeps the grabbed point under the cursor. For example, a left of 0 grabbed

@@ -16,10 +16,21 @@ Module ModuloMsgBox
         frmMensaje.DefInstance.lblText.Text = Text
         frmMensaje.DefInstance.lblTitle.Text = Title
         frmMensaje.DefInstance.lblHeader.Text = Header
+        frmMensaje.DefInstance.cmdCommand.ButtonText = Btn1Text
 
-        ' ShowDialog blocks, so the caller continues only after the form closes. Only Text, Title
-        ' and Header are applied here.
+        ' With SecondsToKillme above 0 a timer closes the form after that many seconds.
+        Dim KillTimer As New Timer
+        If SecondsToKillme > 0 Then
+            KillTimer.Interval = SecondsToKillme * 1000
+            AddHandler KillTimer.Tick, Sub() frmMensaje.DefInstance.Close()
+            KillTimer.Start()
+        End If
+
+        ' ShowDialog blocks, so the caller continues only after the form closes. The form has one
+        ' button, so Buttons, Btn2Text, Btn3Text and ButtonSkin are not used, and Icon is not: the
+        ' picture is the form's own.
         frmMensaje.DefInstance.ShowDialog()  'Show it modally
+        KillTimer.Dispose()
 
     End Sub
 End Module

@@ -365,6 +365,7 @@ Public Class MyButton
                     pevent.Graphics.DrawString(Text, Font, gb3, prx, pry, fc)
                 End If
         End Select
+        gb.Dispose() : gb2.Dispose() : gb3.Dispose() : gb4.Dispose() : gb5.Dispose() : fc.Dispose()
     End Sub
 #End Region
 

@@ -129,6 +129,7 @@ Public Class SHAPES
             myHexagon.AddPolygon(myPoints)
 
             Me.Region = New Region(myHexagon)
+            myHexagon.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -143,6 +144,7 @@ Public Class SHAPES
             myEllipse.AddEllipse(rect)
 
             Me.Region = New Region(myEllipse)
+            myEllipse.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -161,6 +163,7 @@ Public Class SHAPES
             myTriangle.AddPolygon(myPoints)
 
             Me.Region = New Region(myTriangle)
+            myTriangle.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -174,6 +177,7 @@ Public Class SHAPES
             myRectangle.AddRectangle(rect)
 
             Me.Region = New Region(myRectangle)
+            myRectangle.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -187,15 +191,18 @@ Public Class SHAPES
                 Case Style_Value.Solid
                     Dim b As New SolidBrush(Me.BackColor)
                     e.Graphics.FillRegion(b, Me.Region)
+                    b.Dispose()
                 Case Style_Value.Gradient
                     Dim rect As New Rectangle(0, 0, Width(), Height())
 
                     Dim gb As New Drawing2D.LinearGradientBrush(rect, m_gColor1, m_gcolor2, m_gmode)
 
                     e.Graphics.FillRegion(gb, Me.Region)
+                    gb.Dispose()
             End Select
         Catch ex As Exception
         End Try
+        MyBase.OnPaint(e)
 
     End Sub
     ''' <summary>
@@ -245,6 +252,8 @@ Public Class SHAPES
             Dim gb As New Drawing2D.LinearGradientBrush(rect, m_gColor1, m_gcolor2, m_gmode)
             Dim g As Graphics = Me.CreateGraphics()
             g.FillRegion(gb, Me.Region)
+            g.Dispose()
+            gb.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -254,6 +263,8 @@ Public Class SHAPES
             Dim b As New SolidBrush(Me.BackColor)
             Dim g As Graphics = Me.CreateGraphics()
             g.FillRegion(b, Me.Region)
+            g.Dispose()
+            b.Dispose()
         Catch ex As Exception
         End Try
     End Sub

@@ -225,6 +225,8 @@ Public Class frmMain
         End
     End Sub
     Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+        ' The window is dragged only while the left button is held.
+        If e.Button <> MouseButtons.Left Then Exit Sub
         ReleaseCapture()
         SendMessage(Me.Handle.ToInt32, &HA1, 2, 0)
     End Sub
@@ -264,7 +266,8 @@ Public Class frmMain
 
     ''' <summary>
     ''' Sets Stats to 0 when the sample was written to Temp\VB6.ZIP, and to 1 when no record
-    ''' matches. In the second case GetVBP_Name is cleared, so the run button does nothing.
+    ''' matches or a step fails. When no record matches GetVBP_Name is cleared, so the run button
+    ''' does nothing.
     ''' </summary>
     Public Sub GetSource(ByRef Stats As Integer)
         Dim Db As New ADODB.Connection
@@ -318,9 +321,9 @@ Public Class frmMain
         Exit Sub
 err_:
         MsgBox("Error #" & Err.Number & vbCrLf & Err.Description, , "Load Image Error")
-        ' Resume Next carries on with the statement after the failing one, so later steps still
-        ' run after the message.
-        Resume Next
+        ' A failed step leaves no archive of this record to unpack.
+        Stats = 1
+        Exit Sub
     End Sub
 
     Private Sub Help_cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Help_cmd.Click
@@ -408,7 +411,6 @@ err_:
             Rs.MoveNext()
         Loop
 
-        ' MaxCnt later sizes Loaded in getFiles.
         MaxCnt = rn
 
         Rs.Close()
@@ -419,10 +421,11 @@ err_:
 
         Application.DoEvents()
 
-        ' Drive nodes are appended on every call and never cleared.
+        ' The drive nodes are made anew on every call.
         Dim Drives() As String
         Drives = System.IO.Directory.GetLogicalDrives
 
+        T1.Nodes.Clear()
         For Rk = 0 To UBound(Drives)
             Add_Drive(Split(Replace(Drives(Rk), "/", "\"), "\")(0))
         Next
@@ -499,12 +502,12 @@ getit:
         Dim ActIndex As Integer
 
         ActIndex = MaxCnt
-        ' Loaded gets MaxCnt + 1 slots, taken from the last LoadList record count rather than from
-        ' the files just listed.
-        ReDim Loaded(MaxCnt)
+        ' Loaded gets a slot for each file just listed, and one more.
+        ReDim Loaded(L2.Items.Count)
 
 doneGettingFiles:
-        L2.Items(0).Focused = True
+        ' A folder with no files leaves nothing to focus.
+        If L2.Items.Count > 0 Then L2.Items(0).Focused = True
     End Sub
 
     Public Sub Add_Drive(ByVal Path As String)
@@ -692,8 +695,8 @@ doneGettingFiles:
 
         Try
 
-            ' Every matching drive node is selected in turn. When LoadList has added the drives
-            ' more than once, the last match wins.
+            ' Every matching drive node is selected in turn. When a drive was added more than
+            ' once, the last match wins.
             For i = 0 To T1.GetNodeCount(False) - 1
                 If Split(Replace(path, "/", "\"), "\")(0).ToLower = T1.Nodes(i).Text.ToLower Then
                     T1.SelectedNode = T1.Nodes(i)
@@ -734,6 +737,7 @@ doneGettingFiles:
         Timer2.Enabled = False
 
         Static prevGPath As String
+        Static prevLoaded() As Boolean
         ' sm1 is local and False on every tick. It turns True only once i has passed the last
         ' item, and that is what stops the timer for good.
         Dim sm1 As Boolean
@@ -768,10 +772,12 @@ doneGettingFiles:
             Static i As Integer = 0
 
             Try
-                ' A new GPath restarts the scan from the first item.
-                If GPath <> prevGPath And Searching = False Then
+                ' A new GPath, or a new list of the same path (a new Loaded), restarts the scan
+                ' from the first item.
+                If (GPath <> prevGPath Or Loaded IsNot prevLoaded) And Searching = False Then
                     i = 0
                     prevGPath = GPath
+                    prevLoaded = Loaded
                     sm1 = False
                 End If
                 If sm1 = False Then
@@ -855,8 +861,17 @@ doneGettingFiles:
 
         With frmPreview.DefInstance
             h = New System.IO.FileStream(L2.FocusedItem.SubItems(4).Text, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            frmPreview.DefInstance.Picture1.Image = System.Drawing.Image.FromStream(h)
-            h.Close()
+            ' A file that is not a picture is reported and not previewed; the stream is closed
+            ' either way.
+            Try
+                frmPreview.DefInstance.Picture1.Image = System.Drawing.Image.FromStream(h)
+            Catch ex As Exception
+                Beep()
+                MsgBox(Err.Description)
+                Exit Sub
+            Finally
+                h.Close()
+            End Try
             frmPreview.DefInstance.Picture1.Refresh()
 
             ' GetSource uses UseLastDir to find the sample, so the extract button acts on the last
@@ -877,6 +892,7 @@ doneGettingFiles:
 
 
     Private Sub Theme_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Theme.MouseMove
+        If e.Button <> MouseButtons.Left Then Exit Sub
         ReleaseCapture()
         SendMessage(Me.Handle.ToInt32, &HA1, 2, 0)
 

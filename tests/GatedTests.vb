@@ -127,4 +127,23 @@ Public Class GatedTests
                    Assert.False(UI.WaitFor(Function() File.Exists(opened), 1000))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ExtractOfARecordWithNoSourceShowsTheErrorAndUnpacksNothing()
+        UI.Run(Sub()
+                   Data.NewImageDB()
+                   Data.AddRecord("Form", "nosource.jpg", "Project1.vbp", "001", "NoSource", Data.PictureZip(40, 40, Color.Red), Nothing)
+                   Dim main As frmMain = Nothing
+                   Dim output As String = OpenBehindTheGate(main, "nosource.jpg")
+                   Dim messages As New List(Of String)
+                   UI.AnswerMessage(messages)
+                   UI.AnswerMessage(messages)
+
+                   UI.Click(main.VBSAttach_cmd)
+
+                   Assert.StartsWith("Error #", Assert.Single(messages))
+                   Assert.Empty(Directory.GetFileSystemEntries(output))
+                   Assert.Equal(0, SubNO)
+               End Sub)
+    End Sub
 End Class

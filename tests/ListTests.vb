@@ -76,6 +76,33 @@ Public Class ListTests
                    Assert.True(UI.WaitFor(Function() ThumbnailsDone(main)))
                    Assert.StartsWith("解凍に失敗しました", Assert.Single(messages))
                    Assert.Equal({"good.jpg"}, main.L2.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+
+                   ' A category whose only record fails leaves an empty list, with no other box.
+                   Data.AddRecord("Menu", "bad.jpg", "P3.vbp", "001", "Bad", Text.Encoding.ASCII.GetBytes("not a zip"), Nothing)
+                   messages.Clear()
+                   UI.AnswerMessage(messages)
+                   UI.AnswerMessage(messages)
+                   Pick(main.ButtonListBar2)
+                   Assert.StartsWith("解凍に失敗しました", Assert.Single(messages))
+                   Assert.Equal(0, main.L2.Items.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PickingTheSameCategoryAgainGivesTheItemsOutOfSightThumbnailsToo()
+        UI.Run(Sub()
+                   Data.NewImageDB()
+                   For n As Integer = 1 To 21
+                       Data.AddRecord("Form", n & ".jpg", "P.vbp", n.ToString("000"), "S", Data.PictureZip(20, 20, Color.Red), Nothing)
+                   Next
+                   Dim main As frmMain = UI.OpenMain()
+                   Pick(main.barMain)
+                   Assert.True(UI.WaitFor(Function() ThumbnailsDone(main) AndAlso Not main.Timer2.Enabled))
+
+                   Pick(main.barMain)
+
+                   Assert.True(main.L2.Items(20).GetBounds(ItemBoundsPortion.Icon).Top > main.L2.Height, "the last item is in sight")
+                   Assert.True(UI.WaitFor(Function() ThumbnailsDone(main)), "an item has no thumbnail")
                End Sub)
     End Sub
 
@@ -99,17 +126,35 @@ Public Class ListTests
     Public Sub GotoPathWalksTheTreeFromTheRootToTempAndListsItsFiles()
         UI.Run(Sub()
                    Dim main As frmMain = UI.OpenMain()
+                   If Directory.Exists(Data.TempFolder()) Then Directory.Delete(Data.TempFolder(), True)
                    Directory.CreateDirectory(Data.TempFolder())
-                   File.WriteAllText(Path.Combine(Data.TempFolder(), "note.txt"), "x")
-                   ' The drives as LoadList adds them here: the root, whose drive part is "", twice
-                   ' after two picks; the last one is taken.
+                   Dim note As String = Path.Combine(Data.TempFolder(), "note.txt")
+                   File.WriteAllText(note, "x")
+                   ' More pictures than the last category had records (none yet).
+                   For Each name As String In {"a.jpg", "b.jpg"}
+                       Using picture As New Bitmap(20, 20)
+                           picture.Save(Path.Combine(Data.TempFolder(), name), Imaging.ImageFormat.Jpeg)
+                       End Using
+                   Next
+                   ' The root, whose drive part is "", added twice; the last one is taken.
                    main.Add_Drive("")
                    main.Add_Drive("")
 
                    main.GotoPath(ApriPath & "\Temp")
 
                    Assert.Equal(ApriPath & "\Temp", main.T1.SelectedNode.FullPath)
-                   Assert.Contains("note.txt", main.L2.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                   Dim items As List(Of ListViewItem) = main.L2.Items.Cast(Of ListViewItem)().ToList()
+                   Assert.Equal({"a.jpg", "b.jpg", "note.txt"}, items.Select(Function(i) i.Text).OrderBy(Function(t) t))
+                   Assert.True(UI.WaitFor(Function() items.Where(Function(i) i.Text.EndsWith(".jpg")).All(Function(i) i.ImageIndex >= 0)))
+
+                   ' Clicking the file that is not a picture reports it and lets the file go.
+                   Dim messages As New List(Of String)
+                   UI.AnswerMessage(messages)
+                   items.First(Function(i) i.Text = "note.txt").Focused = True
+                   UI.Click(main.L2)
+                   Assert.Single(messages)
+                   Using File.Open(note, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                   End Using
                End Sub)
     End Sub
 
