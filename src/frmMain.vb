@@ -87,7 +87,7 @@ Public Class frmMain
             End
         End If
 
-        ApriPath = Me.GetSpecialFolder(&H15)
+        ApriPath = Me.GetSpecialFolder(CSIDL_TEMPLATES)
         DB_Path = "ImageDB.mdb"
         Dim F1 As String = ApriPath + "\Temp"
         ' Temp must exist before LoadList and GetSource write into it.
@@ -228,7 +228,7 @@ Public Class frmMain
         ' The window is dragged only while the left button is held.
         If e.Button <> MouseButtons.Left Then Exit Sub
         ReleaseCapture()
-        SendMessage(Me.Handle.ToInt32, &HA1, 2, 0)
+        SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
     End Sub
 
     Private Sub Mente_cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mente_cmd.Click
@@ -244,7 +244,7 @@ Public Class frmMain
 
         ' An empty name means no sample has been extracted, so nothing is launched.
         If GetVBP_Name <> "" Then
-            ShellExecute(Me.Handle.ToInt32, "Open", ProgRun, "", ApriPath, 1)
+            ShellExecute(Me.Handle.ToInt32, "Open", ProgRun, "", ApriPath, SW_SHOWNORMAL)
             VBS_Run_cmd_MouseLeave(VBS_Run_cmd, Nothing)
         End If
 
@@ -894,7 +894,7 @@ doneGettingFiles:
     Private Sub Theme_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Theme.MouseMove
         If e.Button <> MouseButtons.Left Then Exit Sub
         ReleaseCapture()
-        SendMessage(Me.Handle.ToInt32, &HA1, 2, 0)
+        SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
 
     End Sub
 
