@@ -40,19 +40,17 @@ Module INI_write
     Private Const MAX_PATH As Integer = 260
 
 	Public Function ReadINI(ByRef section As String, ByRef Key As String, ByRef FileName As String) As String
-		Dim L As Integer
         Dim Buf As New VB6.FixedLengthString(1024)
 		' Values longer than 1023 characters are cut short. A missing key or section comes back as
 		' the empty default.
-		L = GetPrivateProfileString(section, Key, "", Buf.Value, 1024, FileName)
+		GetPrivateProfileString(section, Key, "", Buf.Value, 1024, FileName)
         ' The API ends the text with a null character, so only what comes before the first one is
         ' returned.
         ReadINI = Left(Buf.Value, InStr(Buf.Value, Chr(0)) - 1)
 	End Function
 
 	Public Sub WriteIni(ByRef section As String, ByRef Key As String, ByRef Str_Renamed As String, ByRef FileName As String)
-		Dim writetoINI As Integer
-		writetoINI = WritePrivateProfileString(section, Key, Str_Renamed, FileName)
+		WritePrivateProfileString(section, Key, Str_Renamed, FileName)
 	End Sub
     Public Run_SW As Integer
     <STAThread()> Public Sub Main()
@@ -436,8 +434,6 @@ L0:
 		End If
 	End Sub
 	Public Sub Set_Cur(ByVal obj As Object, ByVal Res As String)
-		Dim ass As System.Reflection.Assembly
-		ass = System.Reflection.Assembly.GetExecutingAssembly
 		' The cursor comes from the embedded resource named "DirF." followed by the file name.
 		Dim Cur As New System.Windows.Forms.Cursor(GetEmbeddedResource("DirF." & Res))
 		obj.Cursor = Cur

@@ -237,30 +237,30 @@ Public Class MyButton
                 ' Convert.ToInt32 rounds halves to the even number. Width 161 gives 80.5, which
                 ' becomes 80, and Width 163 gives 81.5, which becomes 82.
                 prx = Convert.ToInt32(Me.Width / 2) - Convert.ToInt32(StringSize.Width / 2)
-                pry = Convert.ToInt32(Me.Height) - Convert.ToInt32(StringSize.Height) - 2
+                pry = Me.Height - Convert.ToInt32(StringSize.Height) - 2
             Case ContentAlignment.BottomLeft
-                prx = Convert.ToInt32(1)
-                pry = Convert.ToInt32(Me.Height) - Convert.ToInt32(StringSize.Height) - 2
+                prx = 1
+                pry = Me.Height - Convert.ToInt32(StringSize.Height) - 2
             Case ContentAlignment.BottomRight
-                prx = Convert.ToInt32(Me.Width) - Convert.ToInt32(StringSize.Width)
-                pry = Convert.ToInt32(Me.Height) - Convert.ToInt32(StringSize.Height) - 2
+                prx = Me.Width - Convert.ToInt32(StringSize.Width)
+                pry = Me.Height - Convert.ToInt32(StringSize.Height) - 2
             Case ContentAlignment.MiddleCenter
                 prx = Convert.ToInt32(Me.Width / 2) - Convert.ToInt32(StringSize.Width / 2)
                 pry = Convert.ToInt32(Me.Height / 2) - Convert.ToInt32(StringSize.Height / 2)
             Case ContentAlignment.MiddleLeft
-                prx = Convert.ToInt32(1)
+                prx = 1
                 pry = Convert.ToInt32(Me.Height / 2) - Convert.ToInt32(StringSize.Height / 2)
             Case ContentAlignment.MiddleRight
-                prx = Convert.ToInt32(Me.Width) - Convert.ToInt32(StringSize.Width)
+                prx = Me.Width - Convert.ToInt32(StringSize.Width)
                 pry = Convert.ToInt32(Me.Height / 2) - Convert.ToInt32(StringSize.Height / 2)
             Case ContentAlignment.TopCenter
                 prx = Convert.ToInt32(Me.Width / 2) - Convert.ToInt32(StringSize.Width / 2)
                 pry = 1
             Case ContentAlignment.TopLeft
-                prx = Convert.ToInt32(1)
+                prx = 1
                 pry = 1
             Case ContentAlignment.TopRight
-                prx = Convert.ToInt32(Me.Width) - Convert.ToInt32(StringSize.Width)
+                prx = Me.Width - Convert.ToInt32(StringSize.Width)
                 pry = 1
         End Select
 
@@ -270,30 +270,30 @@ Public Class MyButton
             Select Case ImageAlign
                 Case ContentAlignment.BottomCenter
                     imgx = Convert.ToInt32(Me.Width / 2) - Convert.ToInt32(Image.Width / 2)
-                    imgy = Convert.ToInt32(Me.Height) - Convert.ToInt32(Image.Height) - 5
+                    imgy = Me.Height - Image.Height - 5
                 Case ContentAlignment.BottomLeft
-                    imgx = Convert.ToInt32(5)
-                    imgy = Convert.ToInt32(Me.Height) - Convert.ToInt32(Image.Height) - 5
+                    imgx = 5
+                    imgy = Me.Height - Image.Height - 5
                 Case ContentAlignment.BottomRight
-                    imgx = Convert.ToInt32(Me.Width) - Convert.ToInt32(Image.Width) - 5
-                    imgy = Convert.ToInt32(Me.Height) - Convert.ToInt32(Image.Height) - 5
+                    imgx = Me.Width - Image.Width - 5
+                    imgy = Me.Height - Image.Height - 5
                 Case ContentAlignment.MiddleCenter
                     imgx = Convert.ToInt32(Me.Width / 2) - Convert.ToInt32(Image.Width / 2)
                     imgy = Convert.ToInt32(Me.Height / 2) - Convert.ToInt32(Image.Height / 2)
                 Case ContentAlignment.MiddleLeft
-                    imgx = Convert.ToInt32(5)
+                    imgx = 5
                     imgy = Convert.ToInt32(Me.Height / 2) - Convert.ToInt32(Image.Height / 2)
                 Case ContentAlignment.MiddleRight
-                    imgx = Convert.ToInt32(Me.Width) - Convert.ToInt32(Image.Width) - 5
+                    imgx = Me.Width - Image.Width - 5
                     imgy = Convert.ToInt32(Me.Height / 2) - Convert.ToInt32(Image.Height / 2)
                 Case ContentAlignment.TopCenter
                     imgx = Convert.ToInt32(Me.Width / 2) - Convert.ToInt32(Image.Width / 2)
                     imgy = 5
                 Case ContentAlignment.TopLeft
-                    imgx = Convert.ToInt32(5)
+                    imgx = 5
                     imgy = 5
                 Case ContentAlignment.TopRight
-                    imgx = Convert.ToInt32(Me.Width) - Convert.ToInt32(Image.Width) - 5
+                    imgx = Me.Width - Image.Width - 5
                     imgy = 5
             End Select
         End If

@@ -108,14 +108,12 @@ Public Class frmMain
         Menu_Set()
     End Sub
     Public Function GetSpecialFolder(ByRef flg As Integer) As String
-        Dim lRet As Integer
         Dim sPath As New Compatibility.VB6.FixedLengthString(128) '128バイトの固定長文字列を宣言
-        Dim lngRet, RetVal As Integer
+        Dim lngRet As Integer
         GetSpecialFolder = ""
-        lRet = SHGetSpecialFolderLocation(DefInstance.Handle.ToInt32, flg, lngRet)
+        SHGetSpecialFolderLocation(DefInstance.Handle.ToInt32, flg, lngRet)
         If lngRet Then
-            RetVal = SHGetPathFromIDList(lngRet, sPath.Value)
-            lRet = RetVal
+            SHGetPathFromIDList(lngRet, sPath.Value)
             ' The 128-character buffer is cut at the first null character. When no item list comes
             ' back, the result stays empty.
             GetSpecialFolder = Microsoft.VisualBasic.Left(sPath.Value, InStr(sPath.Value, vbNullChar) - 1)
@@ -405,7 +403,6 @@ err_:
             ' FileName so every record keeps its own file. If that name already exists, the rename
             ' fails, the error is skipped and the earlier file stays.
             Rename(ApriPath + "\Temp\TempFig.jpg", ApriPath + "\Temp\" & Rs.Fields("FileName").Value)
-            TempFile = ApriPath + "\Temp\" & Rs.Fields("FileName").Value
             PB1.Value = rn + 1
             rn = rn + 1
             Rs.MoveNext()
@@ -499,9 +496,6 @@ getit:
             z = Dir()
         Loop
 
-        Dim ActIndex As Integer
-
-        ActIndex = MaxCnt
         ' Loaded gets a slot for each file just listed, and one more.
         ReDim Loaded(L2.Items.Count)
 

@@ -90,7 +90,6 @@ Module ModApi
     Public Function Get_FileName(ByRef t As String) As String
         Dim n1 As Integer
         Dim n2 As Integer
-        Dim filename As String
         Get_FileName = t
         ' Keeps the position of the last backslash. "C:\a\b.txt" gives "b.txt", and a string with
         ' no backslash is returned whole.
@@ -102,7 +101,6 @@ Module ModApi
         If n2 > 0 Then
             Get_FileName = Mid(t, n2 + 1)
         End If
-        Exit Function
     End Function
 
     Public Sub Image_Data_ZIP()
@@ -149,18 +147,14 @@ Module ModApi
         Dim cmdlin As String
         Dim Device As String
         Dim File As String
-        Dim FilePath As String
         Device = ""
         File = ""
-        FilePath = File_Path
-        Dim ZipFilePath As String
-        ZipFilePath = File_ZIP_Path
         ' Device receives the folder with its trailing backslash and File receives only the name,
         ' so both go to Zip as separate quoted arguments.
-        Device = GetDirectoryMemberSplit(FilePath, Device, File)
+        Device = GetDirectoryMemberSplit(File_Path, Device, File)
 
-        cmdlin = "-r -1 -q " + Chr(34) + ZipFilePath + Chr(34) + " " + Chr(34) + Device + Chr(34) + " " + Chr(34) + File + Chr(34)
-        Call Zipcmp(cmdlin, ZipFilePath)
+        cmdlin = "-r -1 -q " + Chr(34) + File_ZIP_Path + Chr(34) + " " + Chr(34) + Device + Chr(34) + " " + Chr(34) + File + Chr(34)
+        Call Zipcmp(cmdlin, File_ZIP_Path)
     End Sub
 
     '  ƒtƒHƒ‹ƒ_’P“Æ‚ÌZipFile‚ğì¬
