@@ -89,9 +89,9 @@ Public Class frmMain
 
         ApriPath = Me.GetSpecialFolder(CSIDL_TEMPLATES)
         DB_Path = "ImageDB.mdb"
-        Dim F1 As String = ApriPath + "\Temp"
+        Dim TempPath As String = ApriPath + "\Temp"
         ' Temp must exist before LoadList and GetSource write into it.
-        If Dir(F1, FileAttribute.Directory) = "" Then MkDir(F1)
+        If Dir(TempPath, FileAttribute.Directory) = "" Then MkDir(TempPath)
 
         ' The three sample buttons stay off unless the key check below enables them.
         InitVBS_cmd.Enabled = False : VBSAttach_cmd.Enabled = False : VBS_Run_cmd.Enabled = False
@@ -107,13 +107,13 @@ Public Class frmMain
         Mente_cmd.Text = ""
         Menu_Set()
     End Sub
-    Public Function GetSpecialFolder(ByRef flg As Integer) As String
+    Public Function GetSpecialFolder(ByRef csidl As Integer) As String
         Dim sPath As New Compatibility.VB6.FixedLengthString(128) '128バイトの固定長文字列を宣言
-        Dim lngRet As Integer
+        Dim pidl As Integer
         GetSpecialFolder = ""
-        SHGetSpecialFolderLocation(DefInstance.Handle.ToInt32, flg, lngRet)
-        If lngRet Then
-            SHGetPathFromIDList(lngRet, sPath.Value)
+        SHGetSpecialFolderLocation(DefInstance.Handle.ToInt32, csidl, pidl)
+        If pidl Then
+            SHGetPathFromIDList(pidl, sPath.Value)
             ' The 128-character buffer is cut at the first null character. When no item list comes
             ' back, the result stays empty.
             GetSpecialFolder = Microsoft.VisualBasic.Left(sPath.Value, InStr(sPath.Value, vbNullChar) - 1)
@@ -576,7 +576,7 @@ doneGettingFiles:
 
     End Sub
 
-    Private Sub adjSize(Optional ByVal Strech_Image As Boolean = True)
+    Private Sub adjSize(Optional ByVal Stretch_Image As Boolean = True)
         Dim GR As Graphics
 
         Dim D As Double
@@ -585,9 +585,7 @@ doneGettingFiles:
         Dim top As Integer
         Dim Left_t As Integer
 
-        ' Within this method P1 is a local pen that hides the form's picture box, so the picture
-        ' box is always reached as Me.P1.
-        Dim P1 As System.Drawing.Pen
+        Dim framePen As System.Drawing.Pen
         Dim p2 As System.Drawing.Pen
         Dim p3 As System.Drawing.Pen
         Dim p4 As System.Drawing.Pen
@@ -600,7 +598,7 @@ doneGettingFiles:
         H = 160
         W = 160
 
-        P1 = New System.Drawing.Pen(colbl)
+        framePen = New System.Drawing.Pen(colbl)
         p2 = New System.Drawing.Pen(colts)
         p3 = New System.Drawing.Pen(coltl)
         p4 = New System.Drawing.Pen(colbs)
@@ -610,7 +608,7 @@ doneGettingFiles:
 
         ' D comes from the longer side of Me.P1. The box uses AutoSize mode, so its size is the
         ' loaded picture's size.
-        If Strech_Image = True Then
+        If Stretch_Image = True Then
             If Me.P1.Height > Me.P1.Width Then
                 D = Me.P1.Height / H
             Else
@@ -626,13 +624,13 @@ doneGettingFiles:
 
         End If
 
-        ' H takes the picture's width and W its height, scaled by D so the longer side becomes
+        ' W takes the picture's width and H its height, scaled by D so the longer side becomes
         ' 160. In stretch mode both then shrink by BorderS. Example: a 200x100 picture gives D =
-        ' 200/160 = 1.25, H = 160 and W = 80, then H = 133 and W = 67 after dividing by 1.2.
-        H = Me.P1.Width / D
-        W = Me.P1.Height / D
+        ' 200/160 = 1.25, W = 160 and H = 80, then W = 133 and H = 67 after dividing by 1.2.
+        W = Me.P1.Width / D
+        H = Me.P1.Height / D
 
-        If Strech_Image = True Then
+        If Stretch_Image = True Then
             W = W / BorderS
             H = H / BorderS
         End If
@@ -640,23 +638,23 @@ doneGettingFiles:
         ' Centres the picture in the 160x160 tile. Assigning to Integer rounds half to even, so in
         ' the example top = 46.5 becomes 46 and Left_t = 13.5 becomes 14. R1 ends up as (15, 47,
         ' 131, 65) after the one-pixel inflate.
-        top = (160 - W) / 2
-        Left_t = (160 - H) / 2
+        top = (160 - H) / 2
+        Left_t = (160 - W) / 2
 
-        R1 = New Rectangle(Left_t, top, H, W)
+        R1 = New Rectangle(Left_t, top, W, H)
         R2 = New Rectangle(0, 0, 160, 160)
 
         R1.Inflate(-1, -1)
 
-        P1.Width = 1.5
+        framePen.Width = 1.5
         p2.Width = 1.5
 
         If Me.P1.Image IsNot Nothing Then
-            If Strech_Image Then
+            If Stretch_Image Then
                 p3.Brush = GetBrush(160, 160)
 
                 GR.FillRectangle(p3.Brush, 0, 0, 160, 160)
-                GR.DrawRectangle(P1, R2)
+                GR.DrawRectangle(framePen, R2)
                 GR.DrawLine(p4, 160 - 1, 0, 160 - 1, 160)
                 GR.DrawLine(p4, 0, 160 - 1, 160, 160 - 1)
             End If
@@ -732,9 +730,9 @@ doneGettingFiles:
 
         Static prevGPath As String
         Static prevLoaded() As Boolean
-        ' sm1 is local and False on every tick. It turns True only once i has passed the last
+        ' scanDone is local and False on every tick. It turns True only once i has passed the last
         ' item, and that is what stops the timer for good.
-        Dim sm1 As Boolean
+        Dim scanDone As Boolean
 
         ' Leaves with the timer off when the list is empty; AfterSelect starts it again.
         If (L2.Items.Count < 1) And Searching = False Then Exit Sub
@@ -772,9 +770,9 @@ doneGettingFiles:
                     i = 0
                     prevGPath = GPath
                     prevLoaded = Loaded
-                    sm1 = False
+                    scanDone = False
                 End If
-                If sm1 = False Then
+                If scanDone = False Then
                     Do
                         If Loaded(L2.Items(i).Index) = False Then
                             If Microsoft.VisualBasic.Right(L2.Items(i).SubItems(4).Text, 1) = "\" Then
@@ -787,8 +785,8 @@ doneGettingFiles:
                         End If
 
                         i += 1
-                        If i >= L2.Items.Count And Searching = False Then sm1 = True
-                    Loop While sm1 = False
+                        If i >= L2.Items.Count And Searching = False Then scanDone = True
+                    Loop While scanDone = False
                 End If
 
             Catch
@@ -796,7 +794,7 @@ doneGettingFiles:
         End If
 
         prevGPath = GPath
-        If sm1 = False Then Timer2.Enabled = True
+        If scanDone = False Then Timer2.Enabled = True
     End Sub
 
     Private Sub T1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles T1.AfterSelect
@@ -893,7 +891,7 @@ doneGettingFiles:
     End Sub
 
     Private Sub barMain_ItemClick(ByVal sender As System.Object, ByVal eventArgs As ItemClickEventArgs) Handles barMain.ItemClick
-        Dim gTlg As String = ""
+        Dim categoryTitle As String = ""
         Cursor.Current = Cursors.WaitCursor
 
         ' When no Case matches, Get_Type keeps the previous category and the status text is empty,
@@ -901,14 +899,14 @@ doneGettingFiles:
         Select Case eventArgs.Item.Text
             Case "フォーム枠類"
                 Get_Type = "Form"
-                gTlg = "フォーム枠類"
+                categoryTitle = "フォーム枠類"
                 SubNO = 0
             Case "スタートアップ類"
                 Get_Type = "Stat"
-                gTlg = "スタートアップ類"
+                categoryTitle = "スタートアップ類"
         End Select
 
-        Me.StatusBar.Panels(0).Text = gTlg & "を選択しました。"
+        Me.StatusBar.Panels(0).Text = categoryTitle & "を選択しました。"
         LoadList()
 
         Cursor.Current = Cursors.Default
@@ -955,7 +953,7 @@ doneGettingFiles:
     End Sub
 
     Private Sub ButtonListBar2_ItemClick(ByVal sender As System.Object, ByVal eventArgs As ItemClickEventArgs) Handles ButtonListBar2.ItemClick
-        Dim gTlg As String = ""
+        Dim categoryTitle As String = ""
         Cursor.Current = Cursors.WaitCursor
 
         ' Each Case text must equal a label set in Menu_Set. LoadList matches the code against the
@@ -963,31 +961,31 @@ doneGettingFiles:
         Select Case eventArgs.Item.Text
             Case "メニュー類"
                 Get_Type = "Menu"
-                gTlg = "メニュー類"
+                categoryTitle = "メニュー類"
             Case "コマンドボタン類"
                 Get_Type = "Butn"
-                gTlg = "コマンドボタン類"
+                categoryTitle = "コマンドボタン類"
             Case "フレーム類"
                 Get_Type = "Frme"
-                gTlg = "フレーム類"
+                categoryTitle = "フレーム類"
             Case "パネル類"
                 Get_Type = "Panl"
-                gTlg = "パネル類"
+                categoryTitle = "パネル類"
             Case "タブコントロール類"
                 Get_Type = "Tabc"
-                gTlg = "タブコントロール類"
+                categoryTitle = "タブコントロール類"
             Case "プログレスバー類"
                 Get_Type = "Prgb"
-                gTlg = "プログレスバー類"
+                categoryTitle = "プログレスバー類"
             Case "ステータスバー類"
                 Get_Type = "Stts"
-                gTlg = "ステータスバー類"
+                categoryTitle = "ステータスバー類"
             Case "ウエイティングバー類"
                 Get_Type = "Wait"
-                gTlg = "ウエイティングバー類"
+                categoryTitle = "ウエイティングバー類"
         End Select
 
-        Me.StatusBar.Panels(0).Text = gTlg & "を選択しました。"
+        Me.StatusBar.Panels(0).Text = categoryTitle & "を選択しました。"
         LoadList()
 
         Cursor.Current = Cursors.Default
@@ -995,37 +993,37 @@ doneGettingFiles:
     End Sub
 
     Private Sub ButtonListBar3_ItemClick(ByVal sender As System.Object, ByVal eventArgs As ItemClickEventArgs) Handles ButtonListBar3.ItemClick
-        Dim gTlg As String = ""
+        Dim categoryTitle As String = ""
         Cursor.Current = Cursors.WaitCursor
 
         Select Case eventArgs.Item.Text
             Case "ラベル・テキスト類"
                 Get_Type = "Labl"
-                gTlg = "ラベル・テキスト類"
+                categoryTitle = "ラベル・テキスト類"
             Case "ツールチップス類"
                 Get_Type = "Tips"
-                gTlg = "ツールチップス類"
+                categoryTitle = "ツールチップス類"
             Case "ラインコントロール類"
                 Get_Type = "Line"
-                gTlg = "ラインコントロール類"
+                categoryTitle = "ラインコントロール類"
             Case "メッセージボックス類"
                 Get_Type = "Mesg"
-                gTlg = "メッセージボックス類"
+                categoryTitle = "メッセージボックス類"
             Case "ポップアップメッセージ"
                 Get_Type = "Popu"
-                gTlg = "ポップアップメッセージ"
+                categoryTitle = "ポップアップメッセージ"
             Case "リストボックス類"
                 Get_Type = "List"
-                gTlg = "リストボックス類"
+                categoryTitle = "リストボックス類"
             Case "チェックボックス類"
                 Get_Type = "Chek"
-                gTlg = "チェックボックス類"
+                categoryTitle = "チェックボックス類"
             Case "オプションボタン類"
                 Get_Type = "Optn"
-                gTlg = "オプションボタン類"
+                categoryTitle = "オプションボタン類"
         End Select
 
-        Me.StatusBar.Panels(0).Text = gTlg & "を選択しました。"
+        Me.StatusBar.Panels(0).Text = categoryTitle & "を選択しました。"
         LoadList()
 
         Cursor.Current = Cursors.Default
@@ -1033,37 +1031,37 @@ doneGettingFiles:
     End Sub
 
     Private Sub ButtonListBar4_ItemClick(ByVal sender As System.Object, ByVal eventArgs As ItemClickEventArgs) Handles ButtonListBar4.ItemClick
-        Dim gTlg As String = ""
+        Dim categoryTitle As String = ""
         Cursor.Current = Cursors.WaitCursor
 
         Select Case eventArgs.Item.Text
             Case "コンボボックス類"
                 Get_Type = "Conb"
-                gTlg = "コンボボックス類"
+                categoryTitle = "コンボボックス類"
             Case "ツリービュー類"
                 Get_Type = "Tree"
-                gTlg = "ツリービュー類"
+                categoryTitle = "ツリービュー類"
             Case "スクロールバー類"
                 Get_Type = "Scrl"
-                gTlg = "スクロールバー類"
+                categoryTitle = "スクロールバー類"
             Case "グリッド類"
                 Get_Type = "Grid"
-                gTlg = "グリッド類"
+                categoryTitle = "グリッド類"
             Case "ＵｐＤｏｗｎ類"
                 Get_Type = "Updn"
-                gTlg = "ＵｐＤｏｗｎ類"
+                categoryTitle = "ＵｐＤｏｗｎ類"
             Case "カレンダ類"
                 Get_Type = "Clnd"
-                gTlg = "カレンダ類"
+                categoryTitle = "カレンダ類"
             Case "ＬＥＤ類"
                 Get_Type = "Leds"
-                gTlg = "ＬＥＤ類"
+                categoryTitle = "ＬＥＤ類"
             Case "スライダー類"
                 Get_Type = "Srid"
-                gTlg = "スライダー類"
+                categoryTitle = "スライダー類"
         End Select
 
-        Me.StatusBar.Panels(0).Text = gTlg & "を選択しました。"
+        Me.StatusBar.Panels(0).Text = categoryTitle & "を選択しました。"
         LoadList()
 
         Cursor.Current = Cursors.Default
@@ -1071,28 +1069,28 @@ doneGettingFiles:
     End Sub
 
     Private Sub ButtonListBar5_ItemClick(ByVal sender As System.Object, ByVal eventArgs As ItemClickEventArgs) Handles ButtonListBar5.ItemClick
-        Dim gTlg As String = ""
+        Dim categoryTitle As String = ""
         Cursor.Current = Cursors.WaitCursor
 
         Select Case eventArgs.Item.Text
             Case "特殊効果"
                 Get_Type = "Koka"
-                gTlg = "特殊効果"
+                categoryTitle = "特殊効果"
             Case "レーザー効果"
                 Get_Type = "Leza"
-                gTlg = "レーザー効果"
+                categoryTitle = "レーザー効果"
             Case "バイオリズム類"
                 Get_Type = "Birz"
-                gTlg = "バイオリズム類"
+                categoryTitle = "バイオリズム類"
             Case "オセロ類"
                 Get_Type = "Othl"
-                gTlg = "オセロ類"
+                categoryTitle = "オセロ類"
             Case "その他"
                 Get_Type = "Exam"
-                gTlg = "その他"
+                categoryTitle = "その他"
         End Select
 
-        Me.StatusBar.Panels(0).Text = gTlg & "を選択しました。"
+        Me.StatusBar.Panels(0).Text = categoryTitle & "を選択しました。"
         LoadList()
 
         Cursor.Current = Cursors.Default
