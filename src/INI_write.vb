@@ -49,8 +49,8 @@ Module INI_write
         ReadINI = Left(Buf.Value, InStr(Buf.Value, Chr(0)) - 1)
 	End Function
 
-	Public Sub WriteIni(ByRef section As String, ByRef Key As String, ByRef Str_Renamed As String, ByRef FileName As String)
-		WritePrivateProfileString(section, Key, Str_Renamed, FileName)
+	Public Sub WriteIni(ByRef section As String, ByRef Key As String, ByRef Value As String, ByRef FileName As String)
+		WritePrivateProfileString(section, Key, Value, FileName)
 	End Sub
     Public Run_SW As Integer
     <STAThread()> Public Sub Main()
@@ -231,21 +231,21 @@ L0:
 		End If
 
 	End Function
-	Public Sub Move2Center(ByVal Pic1 As Object, ByVal Pic2 As Object, Optional ByVal Inborder As Boolean = True)
+	Public Sub Move2Center(ByVal Pic As Object, ByVal Pnl As Object, Optional ByVal Inborder As Boolean = True)
 		' Late bound through Object. For example, a panel 400 wide and a picture 300 wide gives a
 		' left of 50. With Inborder, an oversized picture is pinned at 0, 0.
-		Dim NewX As Integer = (Pic2.Width - Pic1.Width) / 2
-		Dim NewY As Integer = (Pic2.Height - Pic1.Height) / 2
+		Dim NewX As Integer = (Pnl.Width - Pic.Width) / 2
+		Dim NewY As Integer = (Pnl.Height - Pic.Height) / 2
 
 		If Inborder Then
 			If NewX < 0 Then NewX = 0
 			If NewY < 0 Then NewY = 0
 		End If
 
-		Pic1.Left = NewX
-		Pic1.Top = NewY
+		Pic.Left = NewX
+		Pic.Top = NewY
 
-		SetCur(Pic1, Pic2)
+		SetCur(Pic, Pnl)
 	End Sub
 
 	Public Sub SetCur(ByVal pic As PictureBox, ByVal pnl As Panel)

@@ -58,32 +58,32 @@ Module ModApi
     Public Function GetDirectoryMemberSplit(ByRef FileName As String, ByRef MakeDir As String, ByRef MakeFile As String) As String
         Dim File As String
         Dim Directory As String
-        Dim Counter As Short
-        Dim substingint As Short
+        Dim ExtLength As Short
+        Dim NameLength As Short
         MakeDir = ""
         MakeFile = ""
         File = ""
         Directory = ""
 
-        Counter = 0
-        substingint = 0
+        ExtLength = 0
+        NameLength = 0
 
-        ' Walks back from the last character until it meets a backslash. Counter keeps only the
+        ' Walks back from the last character until it meets a backslash. ExtLength keeps only the
         ' first dot met from the end, as the extension length including the dot.
-        While Not Mid(FileName, Len(FileName) - substingint, 1) = "\" Or Len(FileName) <= substingint
-            substingint = substingint + 1
-            If (Mid(FileName, Len(FileName) - substingint, 1) = "." And Counter = 0) Then
-                Counter = substingint + 1
+        While Not Mid(FileName, Len(FileName) - NameLength, 1) = "\" Or Len(FileName) <= NameLength
+            NameLength = NameLength + 1
+            If (Mid(FileName, Len(FileName) - NameLength, 1) = "." And ExtLength = 0) Then
+                ExtLength = NameLength + 1
             End If
         End While
 
-        ' For "C:\a\pic.jpg" the walk stops at 7 and Counter is 4, so Directory is "C:\a\" with
-        ' its trailing backslash, MakeFile is "pic.jpg" and MakeDir is "pic". With no dot, Counter
+        ' For "C:\a\pic.jpg" the walk stops at 7 and ExtLength is 4, so Directory is "C:\a\" with
+        ' its trailing backslash, MakeFile is "pic.jpg" and MakeDir is "pic". With no dot, ExtLength
         ' stays 0 and MakeDir is the whole name.
-        Directory = Left(FileName, Len(FileName) - substingint)
-        File = Right(FileName, substingint)
+        Directory = Left(FileName, Len(FileName) - NameLength)
+        File = Right(FileName, NameLength)
         MakeFile = File
-        MakeDir = Left(File, (Len(File) - Counter))
+        MakeDir = Left(File, (Len(File) - ExtLength))
         GetDirectoryMemberSplit = Directory
     End Function
 
