@@ -142,7 +142,7 @@ Module ModApi
         Dir_UNZIP(Dir_ZIP_Path, Dir_UNZIP_Path)
     End Sub
 
-    '  Õ“]‚·‚éZipFile‚ğì¬
+    ' Makes a zip file of one file
     Private Sub File_ZIP(ByRef File_Path As String, ByRef File_ZIP_Path As String)
         Dim cmdlin As String
         Dim Device As String
@@ -157,7 +157,7 @@ Module ModApi
         Call Zipcmp(cmdlin, File_ZIP_Path)
     End Sub
 
-    '  ƒtƒHƒ‹ƒ_’P“Æ‚ÌZipFile‚ğì¬
+    ' Makes a zip file of one folder
     Private Sub Dir_ZIP(ByRef Dir_Path As String, ByRef Dir_ZIP_Path As String)
         Dim cmdlin As String
         cmdlin = "-r -1 -q " + Chr(34) + Dir_ZIP_Path + Chr(34) + " " + Chr(34) + Dir_Path + "\"
@@ -165,7 +165,7 @@ Module ModApi
         Call Zipcmp(cmdlin, Dir_ZIP_Path)
     End Sub
 
-    '  ˆ³kŠÖ”
+    ' Compresses with the given command line
     Private Sub Zipcmp(ByRef cmdlin As String, ByRef FileName As String)
         Dim ret As Integer
         Dim Sz_Out As String = Nothing
@@ -203,8 +203,7 @@ Module ModApi
     End Sub
 
 
-    ' New¤•i
-    ' Path‚ğZ–â‚·‚éŠÖ”
+    ' The folder part of a path
     Public Function GetFilePath(ByVal strString As String, Optional ByVal AddSlash As Boolean = True) As String
         Dim intEnd As Integer
 
@@ -223,7 +222,7 @@ Module ModApi
 
     End Function
 
-    ' null•¶š‚©‚ç‚Ì•ÏŠ·
+    ' Conversion from a null-terminated string
     Public Function DelNullChr(ByVal strBuffer As String) As String
         ' Cuts at the first null, as API calls leave in fixed buffers. A string with no null comes
         ' back unchanged.
@@ -234,7 +233,7 @@ Module ModApi
         End If
     End Function
 
-    ' ƒtƒ@ƒCƒ‹‘¶İ”»’è
+    ' Whether a file exists
     Public Function IsFileExist(ByVal strFileName As String) As Boolean
         Dim ret As Integer
         Dim path As String = Nothing, dirs As String = Nothing
@@ -259,13 +258,9 @@ Module ModApi
             ReDim kbByte(255)
         End Sub
     End Structure
-    'Õª↓ Õª↓ À×°Ük Ú°Œ¾
-    'APIƒtƒHƒ‹ƒ_‘I‘ğÀ²ÀŞ
+    ' API folder selection dialog
 
-    ' BrowseInfo structürÀ² u°ÄŞºİÊŞŞ°Àwindow
-
-    ' BrowseInfo ÏÀ½Ş½Ç‚ÌÃ°ÀŞĞÏÀ
-
+    ' BrowseInfo structure
     Private Structure BROWSEINFO
         ''' <summary>
         ''' Field order and 32-bit Integer fields must follow the Win32 BROWSEINFO layout, or
@@ -281,7 +276,7 @@ Module ModApi
         Dim iImage As Integer
     End Structure
 
-    ' Bitmap Ï°Ìª§Ú°Œ¾
+    ' Bitmap structure
 
     Private Structure Bitmap
         Dim bmType As Integer
@@ -293,7 +288,7 @@ Module ModApi
         Dim bmBits As Integer
     End Structure
 
-    ' winpos Ïª² Ú°Œ¾
+    ' winpos structure
     Public Structure POINTAPI
         ''' <summary>
         ''' Two 32-bit fields in x, Y order, the layout of the Win32 POINT that GetCursorPos fills.
@@ -302,20 +297,20 @@ Module ModApi
         Dim Y As Integer
     End Structure
 
-    ' mouse pointer Ú°Œ¾
+    ' mouse pointer
     Private Declare Function GetCursorPos Lib "user32" (ByRef lpPoint As POINTAPI) As Integer
 
     '  freepidl
     Private Declare Sub CoTaskMemFree Lib "ole32.dll" (ByVal hMem As Integer)
-    ' stringconcatenate (strcat) Ú°Œ¾
+    ' stringconcatenate (strcat)
     Private Declare Function lstrcat Lib "kernel32" Alias "lstrcatA" (ByVal lpString1 As String, ByVal lpString2 As String) As Integer
-    ' ½¸“ÛÂ² ÊŞŞ°Àwindowhandle Ú°Œ¾
+    ' active window handle
 
     Private Declare Function GetActiveWindow Lib "user32" () As Integer
-    ' get path API name Ú°Œ¾
+    ' get path API name
 
     Private Declare Function SHGetPathFromIDList Lib "shell32" (ByVal pidList As Integer, ByVal lpBuffer As String) As Integer
-    ' browsefolder API name Ú°Œ¾
+    ' browsefolder API name
 
     Private Declare Function SHBrowseForFolder Lib "shell32" (ByRef lpBI As BROWSEINFO) As Integer
 
