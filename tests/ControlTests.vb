@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 14 to 18: the reusable controls as a program that places them sees them.
+''' The reusable controls as a program that places them sees them.
 ''' </summary>
 Public Class ControlTests
 

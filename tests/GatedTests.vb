@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 6, 7 and 8, the key-gated buttons. Each test begins behind the key check: it enables the
+''' The key-gated buttons. Each test begins behind the key check: it enables the
 ''' button itself, as the check would.
 ''' </summary>
 Public Class GatedTests

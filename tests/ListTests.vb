@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 3, 4 and 5: the accordion, picking a category, and the preview; with the rules LoadList
+''' The accordion, picking a category, and the preview; with the rules LoadList
 ''' rests on.
 ''' </summary>
 Public Class ListTests

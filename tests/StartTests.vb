@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 1 and 2: the start through INI_write.Main, the key dialog and the main window.
+''' The start through INI_write.Main, the key dialog and the main window.
 ''' </summary>
 Public Class StartTests
     Private ReadOnly IniFile As String = Path.Combine(Application.StartupPath, "SPVB9.ini")

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 9 to 12: help, quit, dragging the window and the theme's boxes.
+''' Help, quit, dragging the window and the theme's boxes.
 ''' </summary>
 Public Class WindowTests
 
