@@ -350,8 +350,6 @@ err_:
         Dim Rs As ADODB.Recordset
         Dim Cmd As ADODB.Command
 
-        Dim z As String = ""
-
         On Error Resume Next
 
         Me.StatusBar.Panels(2).Text = ""
@@ -376,7 +374,7 @@ err_:
         If Rs.EOF Then
             Db.Close()
             Cursor.Current = Cursors.Default
-            ModuloMsgBox.ShowMsg(z, 1, "了解", "いいえ", "キャンセル", "登録されているデータが有りません", "超ﾃﾞﾗｯｸｽ版VB.NET作成ﾌﾟﾛｸﾞﾗﾑ" & vbCrLf & "【かっこえーＶＢ.ＮＥＴ】", 18, 0, 3)
+            ModuloMsgBox.ShowMsg("", 1, "了解", "いいえ", "キャンセル", "登録されているデータが有りません", "超ﾃﾞﾗｯｸｽ版VB.NET作成ﾌﾟﾛｸﾞﾗﾑ" & vbCrLf & "【かっこえーＶＢ.ＮＥＴ】", 18, 0, 3)
             Me.StatusBar.Panels(3).Text = ""
             Exit Sub
         End If
