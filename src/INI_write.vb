@@ -11,7 +11,7 @@ Module INI_write
 		Dim hIcon As Integer
 		Dim iIcon As Integer
 		Dim dwAttributes As Integer
-		<VBFixedString(260), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=260)> Dim szDisplayName As String
+		<VBFixedString(MAX_PATH), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=MAX_PATH)> Dim szDisplayName As String
 		<VBFixedString(80), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=80)> Dim szTypeName As String
 	End Structure
 
@@ -40,17 +40,19 @@ Module INI_write
     Private Const MAX_PATH As Integer = 260
 
 	Public Function ReadINI(ByRef section As String, ByRef Key As String, ByRef FileName As String) As String
+		Dim L As Integer
         Dim Buf As New VB6.FixedLengthString(1024)
 		' Values longer than 1023 characters are cut short. A missing key or section comes back as
 		' the empty default.
-		GetPrivateProfileString(section, Key, "", Buf.Value, 1024, FileName)
+		L = GetPrivateProfileString(section, Key, "", Buf.Value, 1024, FileName)
         ' The API ends the text with a null character, so only what comes before the first one is
         ' returned.
         ReadINI = Left(Buf.Value, InStr(Buf.Value, Chr(0)) - 1)
 	End Function
 
-	Public Sub WriteIni(ByRef section As String, ByRef Key As String, ByRef Value As String, ByRef FileName As String)
-		WritePrivateProfileString(section, Key, Value, FileName)
+	Public Sub WriteIni(ByRef section As String, ByRef Key As String, ByRef Str_Renamed As String, ByRef FileName As String)
+		Dim writetoINI As Integer
+		writetoINI = WritePrivateProfileString(section, Key, Str_Renamed, FileName)
 	End Sub
     Public Run_SW As Integer
     <STAThread()> Public Sub Main()
